@@ -6,6 +6,7 @@ Public Class PanelFileTests
     Private Const PanelFile As String = "C:\DalvifenTotem\xml\panel1.xml"
     Private Shared ReadOnly Exe As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "src", "bin", "Debug", "net48", "DaltaNia.exe"))
     Private ReadOnly folder As String = Directory.CreateTempSubdirectory("daltania").FullName
+    Private ReadOnly target As String = Path.Combine(folder, PanelFile)
 
     ' Starts DaltaNia and tells whether it exited by itself within the time; one still running is then ended.
     Private Function ExitsWithin(milliseconds As Integer, ParamArray args() As String) As Boolean
@@ -19,11 +20,11 @@ Public Class PanelFileTests
     End Function
 
     Private Sub WriteFile(nombre As String, first As String, second As String)
-        File.WriteAllText(Path.Combine(folder, PanelFile), String.Format("<paneles><panel><nombre>{0}</nombre><visible>{1}</visible></panel><panel><nombre>otro</nombre><visible>{2}</visible></panel></paneles>", nombre, first, second))
+        File.WriteAllText(target, String.Format("<paneles><panel><nombre>{0}</nombre><visible>{1}</visible></panel><panel><nombre>otro</nombre><visible>{2}</visible></panel></paneles>", nombre, first, second))
     End Sub
 
     Private Function Visible() As String()
-        Return XDocument.Load(Path.Combine(folder, PanelFile)).Descendants("visible").Select(Function(v) v.Value).ToArray()
+        Return XDocument.Load(target).Descendants("visible").Select(Function(v) v.Value).ToArray()
     End Function
 
     <Fact>
@@ -50,7 +51,6 @@ Public Class PanelFileTests
     <InlineData(Nothing)>
     <InlineData("<paneles><panel><nombre>panel1</nombre>")>
     Public Sub UnreadableFileKeepsTheWindowOpen(content As String)
-        Dim target = Path.Combine(folder, PanelFile)
         If content IsNot Nothing Then File.WriteAllText(target, content)
         Assert.False(ExitsWithin(5000, "panel1", "show"))
         Assert.Equal(content, If(File.Exists(target), File.ReadAllText(target), Nothing))
