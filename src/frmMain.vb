@@ -40,12 +40,13 @@ Public Class frmMain
                 xmlDocument = Nothing
 
                 ' Reached only after a successful save; a missing file or a caught exception
-                ' leaves the form open.
+                ' leaves the form open, the exception's message in its text box.
                 Application.Exit()
             End If
 
         Catch ex As Exception
             Debug.Print(ex.Message)
+            TextBox1.Text = ex.Message
         End Try
     End Sub
 End Class
