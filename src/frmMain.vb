@@ -23,8 +23,7 @@ Public Class frmMain
                 Dim xmlDocument As New System.Xml.XmlDocument
                 xmlDocument.Load(String.Format("C:\DalvifenTotem\xml\{0}.xml", panel))
 
-                Dim nodoVisibilidad As System.Xml.XmlNode = Nothing
-                nodoVisibilidad = xmlDocument.SelectSingleNode(String.Format("//panel[nombre='{0}']/visible", panel))
+                Dim nodoVisibilidad As System.Xml.XmlNode = xmlDocument.SelectSingleNode(String.Format("//panel[nombre='{0}']/visible", panel))
 
                 If Not nodoVisibilidad Is Nothing AndAlso Not nodoVisibilidad.InnerText Is Nothing Then
                     ' Case-sensitive: any value other than exactly "show" hides the panel.
